@@ -1,0 +1,56 @@
+Partial Class frmNewTamilNote
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents SettingsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents toolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents toolStripSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents LblDown As System.Windows.Forms.Label
+    Friend WithEvents ClosePic As System.Windows.Forms.PictureBox
+    Friend WithEvents ShrinkPic As System.Windows.Forms.PictureBox
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents UndoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents WarpTextOnOffToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WindowTopMostOnOffToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SaveCloseToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExitApplicationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SettingGroup As System.Windows.Forms.GroupBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents ALoSaveList As System.Windows.Forms.ListBox
+    Friend WithEvents Button13 As System.Windows.Forms.Button
+    Friend WithEvents Button15 As System.Windows.Forms.Button
+    Friend WithEvents Button17 As System.Windows.Forms.Button
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents AutoSaveCheck As System.Windows.Forms.CheckBox
+    Friend WithEvents OpenType As System.Windows.Forms.GroupBox
+    Friend WithEvents TfTypeUTF32 As System.Windows.Forms.RadioButton
+    Friend WithEvents TfTypeUTF8 As System.Windows.Forms.RadioButton
+    Friend WithEvents TfTypeUTF7 As System.Windows.Forms.RadioButton
+    Friend WithEvents TfType0 As System.Windows.Forms.RadioButton
+    Friend WithEvents TfTypeUnicode As System.Windows.Forms.RadioButton
+    Friend WithEvents Button14 As System.Windows.Forms.Button
+    Friend WithEvents Button18 As System.Windows.Forms.Button
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents TfTypeAscii As System.Windows.Forms.RadioButton
+    Friend WithEvents ChangeEncodingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents SaveThisDocOnStartupToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FontFormatToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents AutoLoadThis As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
+    Friend WithEvents txtSaveEncode As System.Windows.Forms.ComboBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents FullpathALlist As System.Windows.Forms.Label
+    Friend WithEvents ToolStripMenuItem7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CmnuCutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CmnuCopyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CmnuPasteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InsertPictureToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InsertTextToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DateTimeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CustomListToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class
