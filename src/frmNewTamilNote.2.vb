@@ -55,7 +55,6 @@ Partial Public Class frmNewTamilNote
         End If
     End Sub
     'Alternative to standard form border
-    Private Const WM_NCLBUTTONDOWN As Integer = 161
     ''' <summary>
     ''' These are Win32 hit-test codes, passed as wParam with WM_NCLBUTTONDOWN (161).
     ''' </summary>

@@ -51,6 +51,7 @@ Partial Public Class frmNewTamilNote
     Friend WithEvents Button21 As Button
 
     Dim tmpi As Integer
+    Dim MouseIsDown As Boolean
     Const BorderWidth As Integer = 6
     Public tamOnof As Boolean
     Public WindowShrink As Boolean
