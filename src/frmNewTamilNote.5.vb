@@ -27,4 +27,19 @@ Partial Public Class frmNewTamilNote
         Next
     End Sub
 
+    ''' <summary>
+    ''' Turns the item's layout (CheckBox1, LtType2, CheckBox2 in menu order) on or off and the other
+    ''' two off, so one layout rules at a time; each item's tick follows its layout.
+    ''' </summary>
+    Private Sub LayoutToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles UnicodeTamilOnOffToolStripMenuItem.Click, TamilUnicodeType2ToolStripMenuItem.Click, LtTmFontOnOffToolStripMenuItem.Click
+        Dim items() As ToolStripMenuItem = {UnicodeTamilOnOffToolStripMenuItem, TamilUnicodeType2ToolStripMenuItem, LtTmFontOnOffToolStripMenuItem}
+        Dim layouts() As CheckBox = {CheckBox1, LtType2, CheckBox2}
+        Dim turnOn As Boolean = Not layouts(Array.IndexOf(items, sender)).Checked
+        For i As Integer = 0 To 2
+            layouts(i).Checked = turnOn And items(i) Is sender
+            items(i).Checked = layouts(i).Checked
+        Next
+        KeyStatus.Text = "Tamil typing is :" + IIf(turnOn, " ON", " OFF")
+    End Sub
+
 End Class
