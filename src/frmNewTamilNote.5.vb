@@ -42,4 +42,38 @@ Partial Public Class frmNewTamilNote
         KeyStatus.Text = "Tamil typing is :" + IIf(turnOn, " ON", " OFF")
     End Sub
 
+    Private Sub SaveToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SaveToolStripMenuItem.Click
+        SaveTool()
+    End Sub
+
+    Private Sub ChangeEncodingToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ChangeEncodingToolStripMenuItem.Click, Button20.Click
+        OpenType.Visible = True
+        GroupBox1.Visible = False
+        SettingGroup.Visible = False
+        FindGroup.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Each encoding radio holds in its Tag the name saveEncode and OpenEncode match.
+    ''' </summary>
+    Private Sub EncodingRadio_CheckedChanged(sender As Object, e As EventArgs) Handles TfType0.CheckedChanged, TfTypeAscii.CheckedChanged, TfTypeUnicode.CheckedChanged, TfTypeUTF32.CheckedChanged, TfTypeUTF7.CheckedChanged, TfTypeUTF8.CheckedChanged, RadioButton1.Click, RadioButton2.Click
+        If sender.Checked Then txtSaveEncode.Text = sender.Tag
+    End Sub
+
+    Private Sub Button18_Click(sender As Object, e As EventArgs) Handles Button18.Click
+        OpenEncode(flname)
+        OpenType.Visible = False
+    End Sub
+
+    Private Sub Button19_Click(sender As Object, e As EventArgs) Handles Button19.Click
+        OpenEncode(flname)
+    End Sub
+
+    ''' <summary>
+    ''' The close labels and buttons of the floating panels hide the panel they sit on.
+    ''' </summary>
+    Private Sub ClosePanel_Click(sender As Object, e As EventArgs) Handles Label7.Click, Label9.Click, Button21.Click
+        sender.Parent.Visible = False
+    End Sub
+
 End Class

@@ -798,6 +798,7 @@ Partial Class frmNewTamilNote
         Me.RadioButton1.AutoSize = True
         Me.RadioButton1.Location = New System.Drawing.Point(8, 20)
         Me.RadioButton1.Name = "RadioButton1"
+        Me.RadioButton1.Tag = "Encoding.Unicode"
         Me.RadioButton1.Text = "Unicode"
         '
         'RadioButton2
@@ -805,6 +806,7 @@ Partial Class frmNewTamilNote
         Me.RadioButton2.AutoSize = True
         Me.RadioButton2.Location = New System.Drawing.Point(110, 20)
         Me.RadioButton2.Name = "RadioButton2"
+        Me.RadioButton2.Tag = "Encoding.UTF8"
         Me.RadioButton2.Text = "UTF8"
         '
         'Button19
