@@ -76,4 +76,47 @@ Partial Public Class frmNewTamilNote
         sender.Parent.Visible = False
     End Sub
 
+    Private Sub FindToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FindToolStripMenuItem.Click
+        FindGroup.Visible = True
+        GroupBox1.Visible = False
+        OpenType.Visible = False
+        SettingGroup.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Selects the next match of txtFind after the selection, matching case when chkCase is
+    ''' checked. An empty txtFind finds nothing.
+    ''' </summary>
+    Private Function FindNext() As Boolean
+        If txtFind.Text = "" Then Return False
+        Dim at As Integer = rtBox1.Find(txtFind.Text, rtBox1.SelectionStart + rtBox1.SelectionLength, IIf(chkCase.Checked, RichTextBoxFinds.MatchCase, RichTextBoxFinds.None))
+        If at >= 0 Then rtBox1.Select(at, txtFind.Text.Length)
+        Return at >= 0
+    End Function
+
+    Private Sub btnFind_Click(sender As Object, e As EventArgs) Handles btnFind.Click
+        FindNext()
+    End Sub
+
+    Private Sub btnReplace_Click(sender As Object, e As EventArgs) Handles btnReplace.Click
+        If txtFind.Text <> "" AndAlso String.Compare(rtBox1.SelectedText, txtFind.Text, Not chkCase.Checked) = 0 Then
+            rtBox1.SelectedText = txtReplace.Text
+        End If
+        FindNext()
+    End Sub
+
+    Private Sub btnReplaceAll_Click(sender As Object, e As EventArgs) Handles btnReplaceAll.Click
+        rtBox1.Select(0, 0)
+        While FindNext()
+            rtBox1.SelectedText = txtReplace.Text
+        End While
+    End Sub
+
+    ''' <summary>
+    ''' A new search text is searched for from the top.
+    ''' </summary>
+    Private Sub txtFind_TextChanged(sender As Object, e As EventArgs) Handles txtFind.TextChanged
+        rtBox1.Select(0, 0)
+    End Sub
+
 End Class
