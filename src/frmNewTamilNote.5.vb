@@ -72,7 +72,7 @@ Partial Public Class frmNewTamilNote
     ''' <summary>
     ''' The close labels and buttons of the floating panels hide the panel they sit on.
     ''' </summary>
-    Private Sub ClosePanel_Click(sender As Object, e As EventArgs) Handles Label7.Click, Label9.Click, Button21.Click
+    Private Sub ClosePanel_Click(sender As Object, e As EventArgs) Handles Label6.Click, Label7.Click, Label9.Click, Button21.Click
         sender.Parent.Visible = False
     End Sub
 
@@ -117,6 +117,78 @@ Partial Public Class frmNewTamilNote
     ''' </summary>
     Private Sub txtFind_TextChanged(sender As Object, e As EventArgs) Handles txtFind.TextChanged
         rtBox1.Select(0, 0)
+    End Sub
+
+    Private Sub AutoSaveCheck_CheckedChanged(sender As Object, e As EventArgs) Handles AutoSaveCheck.CheckedChanged
+        AutoSaveDoc = AutoSaveCheck.Checked
+    End Sub
+
+    Private Sub AutoSaveCheck_Click(sender As Object, e As EventArgs) Handles AutoSaveCheck.Click
+        WritePrivateProfileString("LorsaNixettings", "AutoSave", IIf(AutoSaveCheck.Checked, 1, 0), Settingsini)
+    End Sub
+
+    Private Sub Button17_Click(sender As Object, e As EventArgs) Handles Button17.Click
+        WritePrivateProfileString("LorsaNixettings", "txtSave", txtSaveEncode.Text, Settingsini)
+    End Sub
+
+    Private Sub ALoSaveList_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ALoSaveList.Click, ALoSaveList.SelectedIndexChanged
+        If ALoSaveList.SelectedIndex >= 0 Then FullpathALlist.Text = ReadSetting("AutoLoad", ALoSaveList.SelectedIndex + 1)
+    End Sub
+
+    ''' <summary>
+    ''' Puts the current document, once it has been saved, at the end of the startup list.
+    ''' </summary>
+    Private Sub AutoLoadThis_Click(sender As Object, e As EventArgs) Handles AutoLoadThis.Click, Button13.Click
+        If ToolStripFilename.Text = "UnTittled" Then Exit Sub
+        Dim count As Integer = Val(ReadSetting("AutoLoad", "Count")) + 1
+        WritePrivateProfileString("AutoLoad", count, ToolStripFilename.Text, Settingsini)
+        WritePrivateProfileString("AutoLoad", "Count", count, Settingsini)
+        ALoSaveList.Items.Clear()
+        LoadALlist()
+    End Sub
+
+    Private Sub SaveThisDocOnStartupToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SaveThisDocOnStartupToolStripMenuItem.Click
+        SaveTool()
+        AutoLoadThis_Click(sender, e)
+    End Sub
+
+    ''' <summary>
+    ''' Removes the selected document from the startup list, moving the later keys up by one.
+    ''' </summary>
+    Private Sub Button15_Click(sender As Object, e As EventArgs) Handles Button15.Click
+        If ALoSaveList.SelectedIndex < 0 Then Exit Sub
+        Dim count As Integer = Val(ReadSetting("AutoLoad", "Count"))
+        For i As Integer = ALoSaveList.SelectedIndex + 1 To count - 1
+            WritePrivateProfileString("AutoLoad", i, ReadSetting("AutoLoad", i + 1), Settingsini)
+        Next
+        WritePrivateProfileString("AutoLoad", count, Nothing, Settingsini)
+        WritePrivateProfileString("AutoLoad", "Count", count - 1, Settingsini)
+        ALoSaveList.Items.Clear()
+        LoadALlist()
+        FullpathALlist.Text = ""
+    End Sub
+
+    Private Sub OpenInNewNote(ByVal path As String)
+        Dim frmNote As New frmNewTamilNote
+        frmNote.Show()
+        frmNote.CalledOpen(path)
+    End Sub
+
+    Private Sub FullpathALlist_Click(sender As Object, e As EventArgs) Handles FullpathALlist.Click
+        If FullpathALlist.Text <> "" Then OpenInNewNote(FullpathALlist.Text)
+    End Sub
+
+    ''' <summary>
+    ''' The first window of the program opens each document on the startup list in a note window of
+    ''' its own; the windows it opens find it open and do not.
+    ''' </summary>
+    Private Sub frmNewTamilNote_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        If Application.OpenForms.Count = 1 Then
+            For i As Integer = 1 To Val(ReadSetting("AutoLoad", "Count"))
+                OpenInNewNote(ReadSetting("AutoLoad", i))
+            Next
+        End If
+        rtBox1.Focus()
     End Sub
 
 End Class

@@ -4,14 +4,28 @@
 ''' Opens a real note window on a settings file of the test's own, as the program starts one.
 ''' </summary>
 Module Note
-    Function Open(Optional iniText As String = "[LorsaNixettings]" & vbCrLf & "AutoSave=0" & vbCrLf & "txtSave=Encoding.UTF8") As frmNewTamilNote
-        Settingsini = IO.Path.Combine(TempDir(), "BrarevelQNote.ini")
-        IO.File.WriteAllText(Settingsini, iniText)
+    Public Const Settings As String = "[LorsaNixettings]" & vbCrLf & "AutoSave=0" & vbCrLf & "txtSave=Encoding.UTF8"
+
+    ''' <summary>
+    ''' With iniText Nothing, the window reads the settings file the last one used.
+    ''' </summary>
+    Function Open(Optional iniText As String = Settings) As frmNewTamilNote
+        If iniText IsNot Nothing Then
+            Settingsini = IO.Path.Combine(TempDir(), "BrarevelQNote.ini")
+            IO.File.WriteAllText(Settingsini, iniText)
+        End If
         Dim f As New frmNewTamilNote
         f.Show()
         Application.DoEvents()
         Return f
     End Function
+
+    ''' <summary>
+    ''' Calls a control's protected On... method, which raises its event as Windows Forms does.
+    ''' </summary>
+    Sub Raise(target As Control, handler As String, e As EventArgs)
+        target.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, {e})
+    End Sub
 
     Function TempDir() As String
         Dim d As String = IO.Path.Combine(IO.Path.GetTempPath(), "norrenix-" & Guid.NewGuid().ToString("N"))

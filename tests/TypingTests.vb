@@ -6,19 +6,15 @@ Public Class TypingTests
     Private Shared Function Typed(f As frmNewTamilNote, ParamArray pressed() As Keys) As String
         For Each k As Keys In pressed
             Dim down As New KeyEventArgs(k)
-            Raise(f.rtBox1, "OnKeyDown", down)
+            Note.Raise(f.rtBox1, "OnKeyDown", down)
             Dim code As Integer = k And Keys.KeyCode
             If down.SuppressKeyPress OrElse down.Alt Then Continue For
             Dim press As New KeyPressEventArgs(If(code >= Keys.NumPad0, ChrW(code - Keys.NumPad0 + 48), Char.ToLowerInvariant(ChrW(code))))
-            Raise(f.rtBox1, "OnKeyPress", press)
+            Note.Raise(f.rtBox1, "OnKeyPress", press)
             If press.KeyChar <> vbNullChar AndAlso Not press.Handled Then f.rtBox1.SelectedText = press.KeyChar
         Next
         Return f.rtBox1.Text
     End Function
-
-    Private Shared Sub Raise(box As Control, handler As String, e As EventArgs)
-        GetType(Control).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, {e})
-    End Sub
 
     <Fact>
     Public Sub UnicodeLayoutTypesAConsonantWithItsPendingSign()
