@@ -48,7 +48,7 @@ Partial Public Class frmNewTamilNote
     ''' code lets Windows run its own sizing loop, as if the user had grabbed that corner of a
     ''' normal border.
     ''' </summary>
-    Private Sub lblResize_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub lblResize_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ResizePic.MouseMove
         If e.Button = Windows.Forms.MouseButtons.Left Then
             ReleaseCapture()
             SendMessage(Me.Handle, WM_NCLBUTTONDOWN, HTBOTTOMRIGHT, 0)

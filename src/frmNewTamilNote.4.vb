@@ -457,7 +457,7 @@ Partial Public Class frmNewTamilNote
         fntCol.Dispose()
     End Sub
 
-    Private Sub FontSelectToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles FontSelectToolStripMenuItem.Click
+    Private Sub FontSelectToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles FontSelectToolStripMenuItem.Click, FontFormatToolStripMenuItem.Click
         GroupBox1.Visible = True
         OpenType.Visible = False
         SettingGroup.Visible = False

@@ -191,4 +191,81 @@ Partial Public Class frmNewTamilNote
         rtBox1.Focus()
     End Sub
 
+    Private Sub UndoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles UndoToolStripMenuItem.Click
+        rtBox1.Undo()
+    End Sub
+
+    Private Sub CmnuCutToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CmnuCutToolStripMenuItem.Click
+        rtBox1.Cut()
+    End Sub
+
+    Private Sub CmnuCopyToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CmnuCopyToolStripMenuItem.Click
+        rtBox1.Copy()
+    End Sub
+
+    Private Sub CmnuPasteToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CmnuPasteToolStripMenuItem.Click
+        rtBox1.Paste()
+    End Sub
+
+    Private Sub WarpTextOnOffToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles WarpTextOnOffToolStripMenuItem.Click
+        rtBox1.WordWrap = Not rtBox1.WordWrap
+        WarpTextOnOffToolStripMenuItem.Checked = rtBox1.WordWrap
+    End Sub
+
+    Private Sub WindowTopMostOnOffToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles WindowTopMostOnOffToolStripMenuItem.Click
+        TopMost = Not TopMost
+        WindowTopMostOnOffToolStripMenuItem.Checked = TopMost
+    End Sub
+
+    Private Sub ExitApplicationToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExitApplicationToolStripMenuItem.Click
+        Application.Exit()
+    End Sub
+
+    Private Sub HelpToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles HelpToolStripMenuItem.Click
+        AboutBox1.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Near an edge the cursor shows that edge's size arrow; with the left button held the window
+    ''' is sized from it, as lblResize_MouseMove sizes it from the grip.
+    ''' </summary>
+    Private Sub frmNewTamilNote_MouseMove(sender As Object, e As MouseEventArgs) Handles Me.MouseMove
+        Dim side As Integer = If(e.X < BorderWidth, 1, If(e.X >= Width - BorderWidth, 2, 0))
+        Dim ends As Integer = If(e.Y < BorderWidth, HTTOP, If(e.Y >= Height - BorderWidth, HTBOTTOM, 0))
+        Dim ht As Integer = If(ends = 0, If(side = 0, 0, HTLEFT + side - 1), ends + side)
+        Dim arrows() As Cursor = {Cursors.SizeWE, Cursors.SizeWE, Cursors.SizeNS, Cursors.SizeNWSE, Cursors.SizeNESW, Cursors.SizeNS, Cursors.SizeNESW, Cursors.SizeNWSE}
+        Cursor = If(ht = 0, Cursors.Default, arrows(ht - HTLEFT))
+        If ht <> 0 AndAlso e.Button = Windows.Forms.MouseButtons.Left Then
+            ReleaseCapture()
+            SendMessage(Me.Handle, WM_NCLBUTTONDOWN, ht, 0)
+        End If
+    End Sub
+
+    Private Sub Panel_MouseMove(sender As Object, e As MouseEventArgs) Handles FindGroup.MouseMove, OpenType.MouseMove, SettingGroup.MouseMove, txtOpen.MouseMove
+        If e.Button = Windows.Forms.MouseButtons.Left Then
+            ReleaseCapture()
+            SendMessage(sender.Handle, WM_NCLBUTTONDOWN, HTCAPTION, 0)
+        End If
+    End Sub
+
+    Private Sub Panel_Enter(sender As Object, e As EventArgs) Handles GroupBox1.Enter, FindGroup.Enter, OpenType.Enter, SettingGroup.Enter, txtOpen.Enter
+        sender.BringToFront()
+    End Sub
+
+    Private Sub ToolStripDropDownButton1_Click(sender As Object, e As EventArgs) Handles ToolStripDropDownButton1.Click
+        ToolStripDropDownButton1.ShowDropDown()
+    End Sub
+
+    Private Sub ToolStripDropDownButton1_MouseDown(sender As Object, e As MouseEventArgs) Handles ToolStripDropDownButton1.MouseDown
+        If e.Button = Windows.Forms.MouseButtons.Right Then MoveForm()
+    End Sub
+
+    Private Sub ToolStripFilename_Click(sender As Object, e As EventArgs) Handles ToolStripFilename.Click
+        rtBox1.Focus()
+    End Sub
+
+    Private Sub SettingsToolStripMenuItem_MouseMove(sender As Object, e As MouseEventArgs) Handles SettingsToolStripMenuItem.MouseMove
+        SettingsToolStripMenuItem.ShowDropDown()
+    End Sub
+
 End Class
