@@ -51,6 +51,7 @@ Partial Public Class frmNewTamilNote
         GroupBox1.Visible = False
         SettingGroup.Visible = False
         FindGroup.Visible = False
+        txtOpen.Visible = False
     End Sub
 
     ''' <summary>
