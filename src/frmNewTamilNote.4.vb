@@ -540,13 +540,13 @@ Partial Public Class frmNewTamilNote
         Exit Sub
     End Sub
 
-    Private Sub GroupBox1_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles GroupBox1.MouseMove
+    Private Sub GroupBox1_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles GroupBox1.MouseMove, FindGroup.MouseMove, OpenType.MouseMove, SettingGroup.MouseMove, txtOpen.MouseMove
         If e.Button = Windows.Forms.MouseButtons.Left Then
             ReleaseCapture()
 
             ' ReleaseCapture frees the mouse so the system can take over. Hit-test code 2 is
             ' HTCAPTION, so Windows drags the group box as if by its title bar.
-            SendMessage(GroupBox1.Handle, WM_NCLBUTTONDOWN, 2, 0)
+            SendMessage(sender.Handle, WM_NCLBUTTONDOWN, 2, 0)
         End If
     End Sub
 

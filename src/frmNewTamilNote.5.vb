@@ -242,13 +242,6 @@ Partial Public Class frmNewTamilNote
         End If
     End Sub
 
-    Private Sub Panel_MouseMove(sender As Object, e As MouseEventArgs) Handles FindGroup.MouseMove, OpenType.MouseMove, SettingGroup.MouseMove, txtOpen.MouseMove
-        If e.Button = Windows.Forms.MouseButtons.Left Then
-            ReleaseCapture()
-            SendMessage(sender.Handle, WM_NCLBUTTONDOWN, HTCAPTION, 0)
-        End If
-    End Sub
-
     Private Sub Panel_Enter(sender As Object, e As EventArgs) Handles GroupBox1.Enter, FindGroup.Enter, OpenType.Enter, SettingGroup.Enter, txtOpen.Enter
         sender.BringToFront()
     End Sub
