@@ -230,23 +230,21 @@ Partial Public Class frmNewTamilNote
 
 
                     Case Keys.PageUp
-                        rtBox1.AppendText("௹")
+                        rtBox1.SelectedText = "௹"
                         e.SuppressKeyPress = True
 
                     ' Suppressing the key press keeps the digit itself from being typed after the
                     ' Tamil numeral.
                     Case Keys.NumPad0
-                        ' AppendText always adds at the end of the text, wherever the caret is.
-                        ' The SelectedText arms below insert at the caret and replace any
-                        ' selection.
-                        rtBox1.AppendText("௦")
+                        ' SelectedText inserts at the caret and replaces any selection.
+                        rtBox1.SelectedText = "௦"
                         e.SuppressKeyPress = True
                     Case Keys.NumPad1
-                        rtBox1.AppendText("௧")
+                        rtBox1.SelectedText = "௧"
                         e.SuppressKeyPress = True
                     Case Keys.NumPad2
                         If ShiftKey = 1 Then
-                            rtBox1.AppendText("௲")
+                            rtBox1.SelectedText = "௲"
                             e.SuppressKeyPress = True
                         Else
                             rtBox1.SelectedText = "௨"
@@ -254,7 +252,7 @@ Partial Public Class frmNewTamilNote
                         End If
                     Case Keys.NumPad3
                         If ShiftKey = 1 Then
-                            rtBox1.AppendText("௳")
+                            rtBox1.SelectedText = "௳"
                             e.SuppressKeyPress = True
                         Else
                             rtBox1.SelectedText = "௩"

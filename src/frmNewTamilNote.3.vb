@@ -698,8 +698,8 @@ Partial Public Class frmNewTamilNote
                     If ResKey <= 0 Then
                         e.KeyChar = ""
                         rtBox1.SelectedText = "சூ"
-                        ResKey = 0
-                        ' ResKey is left at 0 after சூ here, so a following "h" is accepted.
+                        ResKey = -1
+                        ' ResKey is -1 after சூ here, so a following "h" adds nothing.
                         Exit Sub
                     Else
                         ' With a sign pending, this key writes nothing, and the pending sign is
@@ -904,6 +904,9 @@ Partial Public Class frmNewTamilNote
                     If ResKey <= 0 Then
                         e.KeyChar = ""
                         rtBox1.SelectedText = "ளு"
+                        ResKey = -1
+                    Else
+                        e.KeyChar = ""
                         ResKey = -1
                     End If
                 Case "t"
@@ -1614,8 +1617,8 @@ Partial Public Class frmNewTamilNote
             ' sign: 1 from "b" (ெ), 2 from "n" (ே), 3 from "i" (ை). Consonant keys apply TuI and
             ' reset it to 0. MeI is 1 when the last output is a consonant that a following sign
             ' key or "h" may extend. UI is not 0 right after an independent vowel, and blocks sign
-            ' keys there. Apart from "!", these keys never change ResKey, so TextBox2 keeps
-            ' showing the last ResKey value. There is no Case Else and no space case, so unlisted
+            ' keys there. These keys never change ResKey, so TextBox2 keeps showing the last
+            ' ResKey value. There is no Case Else and no space case, so unlisted
             ' keys pass through and leave all three fields as they were.
             Select Case e.KeyChar
                 ' The UI block runs first and clears MeI, so the second block cannot add ் after
@@ -2392,7 +2395,7 @@ Partial Public Class frmNewTamilNote
                     End If
                 Case "Y"
                     e.KeyChar = ""
-                    rtBox1.SelectedText = "ு"
+                    rtBox1.SelectedText = "லு"
                     MeI = 1
                     UI = 0
                 Case "x"
@@ -2518,10 +2521,29 @@ Partial Public Class frmNewTamilNote
                     UI = 0
                     TuI = 0
                 Case "!"
-                    If ResKey <= 0 Then
+                    If TuI = 0 Then
                         e.KeyChar = ""
                         rtBox1.SelectedText = "ஸ"
-                        ResKey = 0
+                        MeI = 1
+                        UI = 0
+                    ElseIf TuI = 1 Then
+                        e.KeyChar = ""
+                        rtBox1.SelectedText = "ஸெ"
+                        MeI = 1
+                        UI = 0
+                        TuI = 0
+                    ElseIf TuI = 2 Then
+                        e.KeyChar = ""
+                        rtBox1.SelectedText = "ஸே"
+                        MeI = 1
+                        UI = 0
+                        TuI = 0
+                    ElseIf TuI = 3 Then
+                        e.KeyChar = ""
+                        rtBox1.SelectedText = "ஸை"
+                        MeI = 0
+                        UI = 0
+                        TuI = 0
                     End If
                 Case "2"
                     e.KeyChar = ""
@@ -3306,7 +3328,7 @@ Partial Public Class frmNewTamilNote
                     End If
                     If ShiftKey = 0 And ResKey = 8 Then
                         e.KeyChar = ""
-                        rtBox1.SelectedText = "_ூ"
+                        rtBox1.SelectedText = "_"
                         ResKey = -1
                     End If
                 Case "K"
@@ -3378,7 +3400,7 @@ Partial Public Class frmNewTamilNote
                     If ResKey <= 0 Then
                         e.KeyChar = ""
                         rtBox1.SelectedText = "N"
-                        ResKey = 0
+                        ResKey = -1
                         Exit Sub
                     Else
                         e.KeyChar = ""
@@ -3420,6 +3442,8 @@ Partial Public Class frmNewTamilNote
                         e.KeyChar = ""
                         rtBox1.SelectedText = "Q"
                         ResKey = -1
+                    Else
+                        e.KeyChar = ""
                     End If
                 ' "Q" writes nothing in this layout and drops any pending sign.
                 Case "Q"
@@ -3530,6 +3554,9 @@ Partial Public Class frmNewTamilNote
                         e.KeyChar = ""
                         rtBox1.SelectedText = "S"
                         ResKey = -1
+                    Else
+                        e.KeyChar = ""
+                        ResKey = -1
                     End If
                 Case "t"
                     If ShiftKey = 0 And ResKey <= 0 Then
@@ -3539,7 +3566,7 @@ Partial Public Class frmNewTamilNote
                     End If
                     If ShiftKey = 0 And ResKey = 1 Then
                         e.KeyChar = ""
-                        rtBox1.SelectedText = "வ்"
+                        rtBox1.SelectedText = "t;"
                         ResKey = -1
                     End If
                     If ShiftKey = 0 And ResKey = 2 Then
@@ -3846,6 +3873,9 @@ Partial Public Class frmNewTamilNote
                         e.KeyChar = ""
                         rtBox1.SelectedText = "‚"
                         ResKey = 0
+                    Else
+                        e.KeyChar = ""
+                        ResKey = -1
                     End If
                 Case ","
                     If ResKey <= 0 Then
@@ -3975,7 +4005,7 @@ Partial Public Class frmNewTamilNote
                     End If
                     If ResKey = 7 Then
                         e.KeyChar = ""
-                        rtBox1.SelectedText = "õ&"
+                        rtBox1.SelectedText = "[&"
                         ResKey = -1
                     End If
                     If ResKey = 8 Then
@@ -4152,9 +4182,7 @@ Partial Public Class frmNewTamilNote
                     rtBox1.SelectedText = "="
                     ResKey = -1
                 Case "+"
-                    ' The first test is ResKey = 0, not <= 0. With ResKey at -1, no block runs,
-                    ' the press is left as it came, and ResKey stays -1.
-                    If ResKey = 0 Then
+                    If ResKey <= 0 Then
                         e.KeyChar = ""
                         rtBox1.SelectedText = "™"
                         ResKey = 0
@@ -4256,6 +4284,9 @@ Partial Public Class frmNewTamilNote
                         e.KeyChar = ""
                         rtBox1.SelectedText = "Ü"
                         ResKey = 0
+                    Else
+                        e.KeyChar = ""
+                        ResKey = -1
                     End If
                 Case "}"
                     e.KeyChar = ""

@@ -5,16 +5,30 @@ Public Class TypingTests
     ''' </summary>
     Private Shared Function Typed(f As frmNewTamilNote, ParamArray pressed() As Keys) As String
         For Each k As Keys In pressed
-            Dim down As New KeyEventArgs(k)
-            Note.Raise(f.rtBox1, "OnKeyDown", down)
             Dim code As Integer = k And Keys.KeyCode
-            If down.SuppressKeyPress OrElse down.Alt Then Continue For
-            Dim press As New KeyPressEventArgs(If(code >= Keys.NumPad0, ChrW(code - Keys.NumPad0 + 48), Char.ToLowerInvariant(ChrW(code))))
-            Note.Raise(f.rtBox1, "OnKeyPress", press)
-            If press.KeyChar <> vbNullChar AndAlso Not press.Handled Then f.rtBox1.SelectedText = press.KeyChar
+            Press(f, k, If(code >= Keys.NumPad0, ChrW(code - Keys.NumPad0 + 48), Char.ToLowerInvariant(ChrW(code))))
         Next
         Return f.rtBox1.Text
     End Function
+
+    ''' <summary>
+    ''' Types each character, with Shift held for capitals and shifted symbols.
+    ''' </summary>
+    Private Shared Function Typed(f As frmNewTamilNote, text As String) As String
+        For Each c As Char In text
+            Press(f, If(Char.IsUpper(c) OrElse "~!@#$%^&*()_+{}|:""<>?".Contains(c), Keys.Shift, Keys.None), c)
+        Next
+        Return f.rtBox1.Text
+    End Function
+
+    Private Shared Sub Press(f As frmNewTamilNote, k As Keys, c As Char)
+        Dim down As New KeyEventArgs(k)
+        Note.Raise(f.rtBox1, "OnKeyDown", down)
+        If down.SuppressKeyPress OrElse down.Alt Then Return
+        Dim press As New KeyPressEventArgs(c)
+        Note.Raise(f.rtBox1, "OnKeyPress", press)
+        If press.KeyChar <> vbNullChar AndAlso Not press.Handled Then f.rtBox1.SelectedText = press.KeyChar
+    End Sub
 
     <Fact>
     Public Sub UnicodeLayoutTypesAConsonantWithItsPendingSign()
@@ -32,6 +46,10 @@ Public Class TypingTests
             f.TamilUnicodeType2ToolStripMenuItem.PerformClick()
             Assert.True(f.LtType2.Checked)
             Assert.Equal("யெய", Typed(f, Keys.B, Keys.A, Keys.A))
+            f.rtBox1.Clear()
+            Assert.Equal("ஸெய", Typed(f, "b!a"))
+            f.rtBox1.Clear()
+            Assert.Equal("லு", Typed(f, "Y"))
         End Using
     End Sub
 
@@ -41,6 +59,16 @@ Public Class TypingTests
             f.LtTmFontOnOffToolStripMenuItem.PerformClick()
             Assert.True(f.CheckBox2.Checked)
             Assert.Equal("baa", Typed(f, Keys.B, Keys.A, Keys.A))
+            f.rtBox1.Clear()
+            Assert.Equal("t;_[&", Typed(f, ";t{k[!"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LegacyFontKeysWithoutASignedFormDropThePendingSign()
+        Using f As frmNewTamilNote = Note.Open()
+            f.LtTmFontOnOffToolStripMenuItem.PerformClick()
+            Assert.Equal("a", Typed(f, "pZp]a"))
         End Using
     End Sub
 
@@ -49,6 +77,8 @@ Public Class TypingTests
         Using f As frmNewTamilNote = Note.Open()
             f.UnicodeTamilOnOffToolStripMenuItem.PerformClick()
             Assert.Equal("௧௨௩", Typed(f, Keys.NumPad1, Keys.NumPad2, Keys.NumPad3))
+            f.rtBox1.Select(1, 0)
+            Assert.Equal("௧௦௨௩", Typed(f, Keys.NumPad0))
         End Using
     End Sub
 
