@@ -139,12 +139,18 @@ Partial Public Class frmNewTamilNote
     End Sub
 
     Private Sub rtBox1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles rtBox1.DragDrop
-        ' Only the first dropped file is used. Image.FromFile throws if that file is not a
-        ' readable image.
-        Dim a As Image = Image.FromFile(CType(e.Data.GetData(DataFormats.FileDrop), Array).GetValue(0).ToString)
-        ' The image goes through the clipboard so Paste can embed it, which replaces whatever the
-        ' clipboard held.
-        System.Windows.Forms.Clipboard.SetImage(a)
+        ' Only the first dropped file is used. A file that is not a readable image is passed
+        ' over and the note stays as it was.
+        Dim a As Image
+        Try
+            a = Image.FromFile(CType(e.Data.GetData(DataFormats.FileDrop), Array).GetValue(0).ToString)
+        Catch ex As Exception
+            Exit Sub
+        End Try
+        ' A copy of the image goes through the clipboard so Paste can embed it, which replaces
+        ' whatever the clipboard held. Disposing the loaded image releases the file.
+        System.Windows.Forms.Clipboard.SetImage(New Bitmap(a))
+        a.Dispose()
         ' Moving the caret to 0 puts the picture at the very start of the note.
         rtBox1.SelectionStart = 0
         rtBox1.Paste()

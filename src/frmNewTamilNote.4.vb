@@ -477,8 +477,8 @@ Partial Public Class frmNewTamilNote
 
     Private Sub FntListBox1_DoubleClick(sender As System.Object, e As System.EventArgs) Handles FntListBox1.DoubleClick
 
-        ' If the font cannot be applied, control jumps to label 11, which treats the list text as
-        ' a font file and applies it at a fixed 12 points.
+        ' If the font cannot be applied, control jumps to label 11, which loads the list text as
+        ' a font file when it names one and applies it at a fixed 12 points.
         On Error GoTo 11
 
         Dim rf As Single = 12
@@ -501,7 +501,7 @@ Partial Public Class frmNewTamilNote
         Dim prvFntLib As New Drawing.Text.PrivateFontCollection
         Dim selFnt As String
         selFnt = FntListBox1.Text.ToString
-        prvFntLib.AddFontFile(FntListBox1.Text.ToString)
+        If IO.File.Exists(selFnt) Then prvFntLib.AddFontFile(FntListBox1.Text.ToString)
 
         ChangeFontSize(rtBox1, 12, FntListBox1.Text.ToString)
         rtBox1.Focus()

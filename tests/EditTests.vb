@@ -63,6 +63,24 @@ Public Class EditTests
             f.rtBox1.SelectAll()
             Note.Raise(f.FntListBox1, "OnDoubleClick", EventArgs.Empty)
             Assert.Equal(name, f.rtBox1.SelectionFont.Name)
+            f.rtBox1.Select(0, 2)
+            f.rtBox1.SelectionFont = New Font(f.rtBox1.SelectionFont.FontFamily, 20)
+            f.rtBox1.Select(0, 4)
+            Note.Raise(f.FntListBox1, "OnDoubleClick", EventArgs.Empty)
+            f.rtBox1.Select(2, 2)
+            Assert.Equal(12.0F, f.rtBox1.SelectionFont.Size)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DroppingAFileThatIsNoImageLeavesTheNoteAsItWas()
+        Dim path As String = IO.Path.Combine(Note.TempDir(), "note.txt")
+        IO.File.WriteAllText(path, "text")
+        Using f As frmNewTamilNote = Note.Open()
+            f.rtBox1.Text = "kept"
+            Dim drop As New DataObject(DataFormats.FileDrop, New String() {path})
+            Note.Raise(f.rtBox1, "OnDragDrop", New DragEventArgs(drop, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+            Assert.Equal("kept", f.rtBox1.Text)
         End Using
     End Sub
 
