@@ -561,7 +561,7 @@ Partial Public Class frmNewTamilNote
             sb.Append("\cellx1000")
             sb.Append("\cellx2000")
             sb.Append("\cellx3000")
-            sb.Append("\intbl \cell \row")
+            sb.Append("\intbl \cell \cell \cell \row")
         Next
         ' \pard resets paragraph properties so text typed after the table is not inside it.
         sb.Append("\pard")
@@ -687,17 +687,18 @@ Partial Public Class frmNewTamilNote
     End Sub
 
     Private Sub Button10_Click(sender As System.Object, e As System.EventArgs) Handles Button10.Click
-        ColorDialog1.ShowDialog()
-
-        ' A cancelled dialog still applies ColorDialog1.Color, which keeps its last value.
-        rtBox1.SelectionColor = ColorDialog1.Color
+        ' A cancelled dialog leaves the colour as it was.
+        If ColorDialog1.ShowDialog() = DialogResult.OK Then
+            rtBox1.SelectionColor = ColorDialog1.Color
+        End If
 
         rtBox1.Focus()
     End Sub
 
     Private Sub Button11_Click(sender As System.Object, e As System.EventArgs) Handles Button11.Click
-        ColorDialog1.ShowDialog()
-        rtBox1.SelectionBackColor = ColorDialog1.Color
+        If ColorDialog1.ShowDialog() = DialogResult.OK Then
+            rtBox1.SelectionBackColor = ColorDialog1.Color
+        End If
         rtBox1.Focus()
     End Sub
 
@@ -767,6 +768,8 @@ Partial Public Class frmNewTamilNote
             grPic.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
             grPic.DrawLine(penPic, HTLEFT, 0, 0, 5)
             grPic.DrawLine(penPic, 0, 5, HTLEFT, HTLEFT)
+            penPic.Dispose()
+            grPic.Dispose()
             ShrinkPic.BackColor = Color.Transparent
             ShrinkPic.Image = ShrinkPicPic
 
@@ -783,6 +786,8 @@ Partial Public Class frmNewTamilNote
             grPic.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
             grPic.DrawLine(penPic, 0, 0, 5, HTLEFT)
             grPic.DrawLine(penPic, 5, HTLEFT, HTLEFT, 0)
+            penPic.Dispose()
+            grPic.Dispose()
             ShrinkPic.BackColor = Color.Transparent
             ShrinkPic.Image = ShrinkPicPic
 
