@@ -405,9 +405,8 @@ Partial Public Class frmNewTamilNote
 
     End Sub
     Private Sub OpenTxtRtfToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles OpenTxtRtfToolStripMenuItem.Click
-        ' A cancelled dialog keeps its previous FileName, which is empty on first use, and then
-        ' nothing opens.
-        OpenFileDialog1.ShowDialog()
+        ' A cancelled dialog opens nothing, so the note stays as it was.
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         flname = OpenFileDialog1.FileName
         If flname = "" Then
 

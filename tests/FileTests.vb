@@ -78,19 +78,27 @@ Public Class FileTests
     Public Sub UnknownExtensionIsRefusedAndChangesNothing()
         Dim path As String = IO.Path.Combine(Note.TempDir(), "note.doc")
         IO.File.WriteAllText(path, "other")
-        Dim closer As New Timer With {.Interval = 200}
-        AddHandler closer.Tick, Sub()
-                                    For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) Not TypeOf o Is frmNewTamilNote).ToList()
-                                        box.Close()
-                                    Next
-                                End Sub
         Using f As frmNewTamilNote = Note.Open()
             f.rtBox1.Text = "kept"
-            closer.Start()
+            Dim closer As Timer = Note.DialogCloser()
             f.CalledOpen(path)
             closer.Stop()
             Assert.Equal("kept", f.rtBox1.Text)
             Assert.Equal("UnTittled", f.ToolStripFilename.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CancellingOpenKeepsTheEditedNote()
+        Dim path As String = IO.Path.Combine(Note.TempDir(), "opened.txt")
+        IO.File.WriteAllText(path, "from disk")
+        Using f As frmNewTamilNote = Note.Open()
+            f.OpenFileDialog1.FileName = path
+            f.rtBox1.Text = "edited"
+            Dim closer As Timer = Note.DialogCloser()
+            f.OpenTxtRtfToolStripMenuItem.PerformClick()
+            closer.Stop()
+            Assert.Equal("edited", f.rtBox1.Text)
         End Using
     End Sub
 End Class

@@ -27,6 +27,20 @@ Module Note
         target.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, {e})
     End Sub
 
+    ''' <summary>
+    ''' Starts a timer that closes every window but the notes, as a user cancels a dialog.
+    ''' </summary>
+    Function DialogCloser() As Timer
+        Dim closer As New Timer With {.Interval = 200}
+        AddHandler closer.Tick, Sub()
+                                    For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) Not TypeOf o Is frmNewTamilNote).ToList()
+                                        box.Close()
+                                    Next
+                                End Sub
+        closer.Start()
+        Return closer
+    End Function
+
     Function TempDir() As String
         Dim d As String = IO.Path.Combine(IO.Path.GetTempPath(), "norrenix-" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(d)
