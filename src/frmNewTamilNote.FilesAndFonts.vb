@@ -41,7 +41,6 @@ Partial Public Class frmNewTamilNote
         ' previous read out of the result.
         res = GetPrivateProfileString("LorsaNixettings", "txtSave", "", TempTxt, 255, Settingsini)
 
-        Dim YService As Double = Val(Microsoft.VisualBasic.Left(TempTxt, res))
         ' The raw value is what saveEncode and OpenEncode match, such as "Encoding.UTF8". An empty
         ' value falls back to Encoding.Unicode there.
         txtSaveEncode.Text = Microsoft.VisualBasic.Left(TempTxt, res)
@@ -169,12 +168,12 @@ Partial Public Class frmNewTamilNote
 
         ' The empty name is replaced in the textbox itself, so the fallback sticks for later opens
         ' and saves.
-        If txtSaveEncode.Text.ToString = "" Then
+        If txtSaveEncode.Text = "" Then
             txtSaveEncode.Text = "Encoding.Unicode"
         End If
         ' Only these exact names write a file; any other text writes nothing and leaves the file
         ' as it was. Existing files are overwritten, not appended to.
-        Select Case txtSaveEncode.Text.ToString
+        Select Case txtSaveEncode.Text
             Case "Encoding.Default"
                 writetxt = New IO.StreamWriter(flname, False)
                 Try
@@ -187,7 +186,7 @@ Partial Public Class frmNewTamilNote
                     ' The Finally block disposes the writer even when Write throws, so the file
                     ' handle is released.
                     If writetxt IsNot Nothing Then
-                        CType(writetxt, IDisposable).Dispose()
+                        writetxt.Dispose()
                     End If
                 End Try
             Case "Encoding.ASCII"
@@ -199,7 +198,7 @@ Partial Public Class frmNewTamilNote
                     writetxtAc.Dispose()
                 Finally
                     If writetxtAc IsNot Nothing Then
-                        CType(writetxtAc, IDisposable).Dispose()
+                        writetxtAc.Dispose()
                     End If
                 End Try
 
@@ -212,7 +211,7 @@ Partial Public Class frmNewTamilNote
                     writetxtUni.Dispose()
                 Finally
                     If writetxtUni IsNot Nothing Then
-                        CType(writetxtUni, IDisposable).Dispose()
+                        writetxtUni.Dispose()
                     End If
                 End Try
 
@@ -227,7 +226,7 @@ Partial Public Class frmNewTamilNote
                     writetxt32.Dispose()
                 Finally
                     If writetxt32 IsNot Nothing Then
-                        CType(writetxt32, IDisposable).Dispose()
+                        writetxt32.Dispose()
                     End If
                 End Try
 
@@ -242,7 +241,7 @@ Partial Public Class frmNewTamilNote
                     writetxtAf7.Dispose()
                 Finally
                     If writetxtAf7 IsNot Nothing Then
-                        CType(writetxtAf7, IDisposable).Dispose()
+                        writetxtAf7.Dispose()
                     End If
                 End Try
             Case "Encoding.UTF8"
@@ -254,7 +253,7 @@ Partial Public Class frmNewTamilNote
                     writetxtAf8.Dispose()
                 Finally
                     If writetxtAf8 IsNot Nothing Then
-                        CType(writetxtAf8, IDisposable).Dispose()
+                        writetxtAf8.Dispose()
                     End If
                 End Try
             Case Else
@@ -265,14 +264,12 @@ Partial Public Class frmNewTamilNote
     End Sub
 
     Private Sub SaveTool()
-        flname = ToolStripFilename.Text.ToString
-        Dim tempStr As String
-        tempStr = flname.ToString
+        flname = ToolStripFilename.Text
 
         ' An empty name saves nothing. "UnTittled" is matched exactly, case included, and prompts
         ' for a name. Only .rtf and .txt endings, in any case, are written; anything else,
         ' including a cancelled dialog with no name, writes nothing.
-        Select Case tempStr
+        Select Case flname
             Case ""
             Case "UnTittled"
                 SaveFileDialog1.ShowDialog()
@@ -290,11 +287,7 @@ Partial Public Class frmNewTamilNote
 
                 End If
             Case Else
-                Dim tempStr_ As String
-
-                tempStr_ = UCase(Microsoft.VisualBasic.Right(flname, 4)).ToString
-
-                Select Case tempStr_
+                Select Case UCase(Microsoft.VisualBasic.Right(flname, 4))
                     Case ".RTF"
                         rtBox1.SaveFile(flname, RichTextBoxStreamType.RichText)
                         ToolStripFilename.Text = flname
@@ -318,13 +311,13 @@ Partial Public Class frmNewTamilNote
         Dim Read_Af7 As IO.StreamReader
         Dim Read_Af8 As IO.StreamReader
 
-        If txtSaveEncode.Text.ToString = "" Then
+        If txtSaveEncode.Text = "" Then
             txtSaveEncode.Text = "Encoding.Unicode"
         End If
         ' The default matches saveEncode, so a file saved with an empty setting opens with the
         ' same encoding. This StreamReader overload still detects a byte order mark, so a BOM in
         ' the file overrides the chosen encoding.
-        Select Case txtSaveEncode.Text.ToString
+        Select Case txtSaveEncode.Text
             Case "Encoding.Default"
                 readE = New IO.StreamReader(NewFlname, Encoding.Default)
                 Try
@@ -333,7 +326,7 @@ Partial Public Class frmNewTamilNote
                     readE.Close()
                 Finally
                     If readE IsNot Nothing Then
-                        CType(readE, IDisposable).Dispose()
+                        readE.Dispose()
                     End If
                 End Try
             Case "Encoding.ASCII"
@@ -344,7 +337,7 @@ Partial Public Class frmNewTamilNote
                     reade_Asc.Close()
                 Finally
                     If reade_Asc IsNot Nothing Then
-                        CType(reade_Asc, IDisposable).Dispose()
+                        reade_Asc.Dispose()
                     End If
                 End Try
 
@@ -356,7 +349,7 @@ Partial Public Class frmNewTamilNote
                     readUni.Close()
                 Finally
                     If readUni IsNot Nothing Then
-                        CType(readUni, IDisposable).Dispose()
+                        readUni.Dispose()
                     End If
                 End Try
 
@@ -370,7 +363,7 @@ Partial Public Class frmNewTamilNote
                     Read_32.Close()
                 Finally
                     If Read_32 IsNot Nothing Then
-                        CType(Read_32, IDisposable).Dispose()
+                        Read_32.Dispose()
                     End If
                 End Try
 
@@ -384,7 +377,7 @@ Partial Public Class frmNewTamilNote
                     Read_Af7.Close()
                 Finally
                     If Read_Af7 IsNot Nothing Then
-                        CType(Read_Af7, IDisposable).Dispose()
+                        Read_Af7.Dispose()
                     End If
                 End Try
             Case "Encoding.UTF8"
@@ -395,7 +388,7 @@ Partial Public Class frmNewTamilNote
                     Read_Af8.Close()
                 Finally
                     If Read_Af8 IsNot Nothing Then
-                        CType(Read_Af8, IDisposable).Dispose()
+                        Read_Af8.Dispose()
                     End If
                 End Try
             Case Else
@@ -447,9 +440,8 @@ Partial Public Class frmNewTamilNote
         ' Clearing first keeps repeated opening from listing fonts twice.
         FntListBox1.Items.Clear()
         Dim fntCol As New Drawing.Text.InstalledFontCollection
-        Dim fntAraay() As FontFamily = fntCol.Families
         Dim onefnt As FontFamily
-        For Each onefnt In fntAraay
+        For Each onefnt In fntCol.Families
             FntListBox1.Items.Add(onefnt.Name)
         Next
 
@@ -499,10 +491,10 @@ Partial Public Class frmNewTamilNote
 
         Dim prvFntLib As New Drawing.Text.PrivateFontCollection
         Dim selFnt As String
-        selFnt = FntListBox1.Text.ToString
-        If IO.File.Exists(selFnt) Then prvFntLib.AddFontFile(FntListBox1.Text.ToString)
+        selFnt = FntListBox1.Text
+        If IO.File.Exists(selFnt) Then prvFntLib.AddFontFile(selFnt)
 
-        ChangeFontSize(rtBox1, 12, FntListBox1.Text.ToString)
+        ChangeFontSize(rtBox1, 12, FntListBox1.Text)
         rtBox1.Focus()
     End Sub
 
@@ -512,9 +504,9 @@ Partial Public Class frmNewTamilNote
         If fontSize <= 0 Then
             Throw New InvalidProgramException("Invalid font size parameter to ChangeFontSize")
         End If
-        Dim selectionStart As Double = rtb.SelectionStart
-        Dim selectionLength As Double = rtb.SelectionLength
-        Dim rtbStart As Double = 0
+        Dim selectionStart As Integer = rtb.SelectionStart
+        Dim selectionLength As Integer = rtb.SelectionLength
+        Dim rtbStart As Integer = 0
         ' A selection of at most one character is set in one step and keeps its style. Longer
         ' selections go through rtbTemp one character at a time, so each character keeps its own
         ' style: bold, regular and italic characters all take the new face and size but stay bold,
@@ -526,16 +518,16 @@ Partial Public Class frmNewTamilNote
         ' rtbTemp holds only the selected RTF, so its text starts at index 0, which is why
         ' rtbStart stays 0.
         rtbTemp.Rtf = rtb.SelectedRtf
-        Dim i As Double = 0
+        Dim i As Integer = 0
 
         For i = 0 To selectionLength - 1
-            rtbTemp.[Select](CInt(rtbStart + i), 1)
+            rtbTemp.Select(rtbStart + i, 1)
             rtbTemp.SelectionFont = New Font(fntName, fontSize, rtbTemp.SelectionFont.Style)
         Next
-        rtbTemp.[Select](CInt(rtbStart), CInt(selectionLength))
+        rtbTemp.Select(rtbStart, selectionLength)
         rtb.SelectedRtf = rtbTemp.SelectedRtf
         ' The original range is selected again because pasting SelectedRtf replaces the selection.
-        rtb.[Select](CInt(selectionStart), CInt(selectionLength))
+        rtb.Select(selectionStart, selectionLength)
         Exit Sub
     End Sub
 
