@@ -11,7 +11,7 @@ Partial Public Class frmNewTamilNote
         Dim res As Long = 0
         ' The API writes into this buffer, so it must already hold 255 characters to match the
         ' size passed.
-        TempTxt = New String(Chr(0), 255)
+        TempTxt = New String(vbNullChar, 255)
         res = GetPrivateProfileString("LorsaNixettings", "AutoSave", "", TempTxt, 255, Settingsini)
         ' GetPrivateProfileString returns the count of characters copied, so Left drops the
         ' padding nulls. A missing key returns the empty default, and Val of empty or non-numeric
@@ -535,9 +535,9 @@ Partial Public Class frmNewTamilNote
         If e.Button = Windows.Forms.MouseButtons.Left Then
             ReleaseCapture()
 
-            ' ReleaseCapture frees the mouse so the system can take over. Hit-test code 2 is
-            ' HTCAPTION, so Windows drags the group box as if by its title bar.
-            SendMessage(sender.Handle, WM_NCLBUTTONDOWN, 2, 0)
+            ' ReleaseCapture frees the mouse so the system can take over. With HTCAPTION,
+            ' Windows drags the group box as if by its title bar.
+            SendMessage(sender.Handle, WM_NCLBUTTONDOWN, HTCAPTION, 0)
         End If
     End Sub
 
@@ -566,20 +566,20 @@ Partial Public Class frmNewTamilNote
     Private Sub Button4_Click(sender As System.Object, e As System.EventArgs) Handles Button4.Click
         On Error Resume Next
 
-        Dim with12 As Font = rtBox1.SelectionFont
+        Dim selFont As Font = rtBox1.SelectionFont
 
-        Dim boldState As FontStyle
+        Dim newStyle As FontStyle
         ' Toggle bold state.
-        boldState = 0
-        With with12
+        newStyle = 0
+        With selFont
             ' FontStyle flags are distinct bits (Bold 1, Italic 2, Underline 4, Strikeout 8), so
             ' summing them equals Or. An italic underlined font, 6, becomes 7 here.
-            boldState = boldState + IIf(Not (.Bold), FontStyle.Bold, 0)
-            boldState = boldState + IIf(.Italic, FontStyle.Italic, 0)
-            boldState = boldState + IIf(.Underline, FontStyle.Underline, 0)
-            boldState = boldState + IIf(.Strikeout, FontStyle.Strikeout, 0)
+            newStyle = newStyle + IIf(Not (.Bold), FontStyle.Bold, 0)
+            newStyle = newStyle + IIf(.Italic, FontStyle.Italic, 0)
+            newStyle = newStyle + IIf(.Underline, FontStyle.Underline, 0)
+            newStyle = newStyle + IIf(.Strikeout, FontStyle.Strikeout, 0)
         End With
-        rtBox1.SelectionFont = New Font(with12, boldState)
+        rtBox1.SelectionFont = New Font(selFont, newStyle)
         rtBox1.Focus()
     End Sub
 
@@ -604,58 +604,58 @@ Partial Public Class frmNewTamilNote
     Private Sub Button5_Click(sender As System.Object, e As System.EventArgs) Handles Button5.Click
         On Error Resume Next
 
-        Dim with12 As Font = rtBox1.SelectionFont
+        Dim selFont As Font = rtBox1.SelectionFont
 
-        Dim boldState As FontStyle
+        Dim newStyle As FontStyle
         ' Toggle italic state.
-        boldState = 0
-        With with12
-            boldState = boldState + IIf(.Bold, FontStyle.Bold, 0)
+        newStyle = 0
+        With selFont
+            newStyle = newStyle + IIf(.Bold, FontStyle.Bold, 0)
             ' This is the same rebuild as bold, but only the italic bit is inverted.
-            boldState = boldState + IIf(Not (.Italic), FontStyle.Italic, 0)
-            boldState = boldState + IIf(.Underline, FontStyle.Underline, 0)
-            boldState = boldState + IIf(.Strikeout, FontStyle.Strikeout, 0)
+            newStyle = newStyle + IIf(Not (.Italic), FontStyle.Italic, 0)
+            newStyle = newStyle + IIf(.Underline, FontStyle.Underline, 0)
+            newStyle = newStyle + IIf(.Strikeout, FontStyle.Strikeout, 0)
         End With
-        rtBox1.SelectionFont = New Font(with12, boldState)
+        rtBox1.SelectionFont = New Font(selFont, newStyle)
         rtBox1.Focus()
     End Sub
 
     Private Sub Button12_Click(sender As System.Object, e As System.EventArgs) Handles Button12.Click
         On Error Resume Next
 
-        Dim with12 As Font = rtBox1.SelectionFont
+        Dim selFont As Font = rtBox1.SelectionFont
 
-        Dim boldState As FontStyle
+        Dim newStyle As FontStyle
         ' Toggle strikeout state.
-        boldState = 0
-        With with12
-            boldState = boldState + IIf(.Bold, FontStyle.Bold, 0)
-            boldState = boldState + IIf(.Italic, FontStyle.Italic, 0)
-            boldState = boldState + IIf(.Underline, FontStyle.Underline, 0)
+        newStyle = 0
+        With selFont
+            newStyle = newStyle + IIf(.Bold, FontStyle.Bold, 0)
+            newStyle = newStyle + IIf(.Italic, FontStyle.Italic, 0)
+            newStyle = newStyle + IIf(.Underline, FontStyle.Underline, 0)
             ' This is the same rebuild, but only the strikeout bit is inverted.
-            boldState = boldState + IIf(Not (.Strikeout), FontStyle.Strikeout, 0)
+            newStyle = newStyle + IIf(Not (.Strikeout), FontStyle.Strikeout, 0)
 
         End With
-        rtBox1.SelectionFont = New Font(with12, boldState)
+        rtBox1.SelectionFont = New Font(selFont, newStyle)
         rtBox1.Focus()
     End Sub
 
     Private Sub Button6_Click(sender As System.Object, e As System.EventArgs) Handles Button6.Click
         On Error Resume Next
 
-        Dim with12 As Font = rtBox1.SelectionFont
+        Dim selFont As Font = rtBox1.SelectionFont
 
-        Dim boldState As FontStyle
+        Dim newStyle As FontStyle
         ' Toggle underline state.
-        boldState = 0
-        With with12
-            boldState = boldState + IIf(.Bold, FontStyle.Bold, 0)
-            boldState = boldState + IIf(.Italic, FontStyle.Italic, 0)
+        newStyle = 0
+        With selFont
+            newStyle = newStyle + IIf(.Bold, FontStyle.Bold, 0)
+            newStyle = newStyle + IIf(.Italic, FontStyle.Italic, 0)
             ' This is the same rebuild, but only the underline bit is inverted.
-            boldState = boldState + IIf(Not (.Underline), FontStyle.Underline, 0)
-            boldState = boldState + IIf(.Strikeout, FontStyle.Strikeout, 0)
+            newStyle = newStyle + IIf(Not (.Underline), FontStyle.Underline, 0)
+            newStyle = newStyle + IIf(.Strikeout, FontStyle.Strikeout, 0)
         End With
-        rtBox1.SelectionFont = New Font(with12, boldState)
+        rtBox1.SelectionFont = New Font(selFont, newStyle)
         rtBox1.Focus()
     End Sub
 
@@ -757,8 +757,8 @@ Partial Public Class frmNewTamilNote
 
             Dim penPic As New Pen(Color.Gray, 2)
             grPic.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
-            grPic.DrawLine(penPic, HTLEFT, 0, 0, 5)
-            grPic.DrawLine(penPic, 0, 5, HTLEFT, HTLEFT)
+            grPic.DrawLine(penPic, 10, 0, 0, 5)
+            grPic.DrawLine(penPic, 0, 5, 10, 10)
             penPic.Dispose()
             grPic.Dispose()
             ShrinkPic.BackColor = Color.Transparent
@@ -775,8 +775,8 @@ Partial Public Class frmNewTamilNote
 
             Dim penPic As New Pen(Color.Gray, 2)
             grPic.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
-            grPic.DrawLine(penPic, 0, 0, 5, HTLEFT)
-            grPic.DrawLine(penPic, 5, HTLEFT, HTLEFT, 0)
+            grPic.DrawLine(penPic, 0, 0, 5, 10)
+            grPic.DrawLine(penPic, 5, 10, 10, 0)
             penPic.Dispose()
             grPic.Dispose()
             ShrinkPic.BackColor = Color.Transparent

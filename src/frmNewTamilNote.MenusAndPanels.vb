@@ -13,7 +13,7 @@ Partial Public Class frmNewTamilNote
     ''' Reads one value of Settingsini, the empty text when it is missing.
     ''' </summary>
     Private Function ReadSetting(ByVal section As String, ByVal key As String) As String
-        Dim TempTxt As String = New String(Chr(0), 1024)
+        Dim TempTxt As String = New String(vbNullChar, 1024)
         Dim res As Long = GetPrivateProfileString(section, key, "", TempTxt, 1024, Settingsini)
         Return Microsoft.VisualBasic.Left(TempTxt, res)
     End Function
@@ -228,7 +228,7 @@ Partial Public Class frmNewTamilNote
 
     ''' <summary>
     ''' Near an edge the cursor shows that edge's size arrow; with the left button held the window
-    ''' is sized from it, as lblResize_MouseMove sizes it from the grip.
+    ''' is sized from it, as ResizePic_MouseMove sizes it from the grip.
     ''' </summary>
     Private Sub frmNewTamilNote_MouseMove(sender As Object, e As MouseEventArgs) Handles Me.MouseMove
         Dim side As Integer = If(e.X < BorderWidth, 1, If(e.X >= Width - BorderWidth, 2, 0))

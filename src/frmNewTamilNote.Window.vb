@@ -48,7 +48,7 @@ Partial Public Class frmNewTamilNote
     ''' code lets Windows run its own sizing loop, as if the user had grabbed that corner of a
     ''' normal border.
     ''' </summary>
-    Private Sub lblResize_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ResizePic.MouseMove
+    Private Sub ResizePic_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ResizePic.MouseMove
         If e.Button = Windows.Forms.MouseButtons.Left Then
             ReleaseCapture()
             SendMessage(Me.Handle, WM_NCLBUTTONDOWN, HTBOTTOMRIGHT, 0)
@@ -190,16 +190,16 @@ Partial Public Class frmNewTamilNote
                 Select Case e.KeyCode
 
 
-                    ' Key codes 49 to 51 are the top-row keys 1 to 3. Alt with one of them clears
-                    ' the other two mode boxes but never ticks its own.
-                    Case 49
+                    ' Alt with one of the top-row keys 1 to 3 clears the other two mode boxes but
+                    ' never ticks its own.
+                    Case Keys.D1
                         CheckBox2.Checked = False
                         LtType2.Checked = False
-                    Case 50
+                    Case Keys.D2
                         CheckBox1.Checked = False
 
                         LtType2.Checked = False
-                    Case 51
+                    Case Keys.D3
                         CheckBox1.Checked = False
                         CheckBox2.Checked = False
 
