@@ -12,7 +12,7 @@ Partial Class frmNewTamilNote
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents UndoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents WarpTextOnOffToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WrapTextOnOffToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents WindowTopMostOnOffToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents SaveCloseToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

@@ -729,12 +729,12 @@ Partial Public Class frmNewTamilNote
 
         advLposs -= 1
         ' The item scrolls one pixel per tick. Once its right edge passes 0 it is parked 32 px
-        ' past the form's right edge, this timer stops and NetConnet starts. A 200 px wide item
+        ' past the form's right edge, this timer stops and NetConnect starts. A 200 px wide item
         ' stops at Left -200.
         If Panel1.Controls(1).Left + Panel1.Controls(1).Width <= 0 Then
             Panel1.Controls(1).Left = Me.Width + 32
             addRunner1.Stop()
-            NetConnet.Start()
+            NetConnect.Start()
 
         End If
     End Sub

@@ -208,9 +208,9 @@ Partial Public Class frmNewTamilNote
         rtBox1.Paste()
     End Sub
 
-    Private Sub WarpTextOnOffToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles WarpTextOnOffToolStripMenuItem.Click
+    Private Sub WrapTextOnOffToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles WrapTextOnOffToolStripMenuItem.Click
         rtBox1.WordWrap = Not rtBox1.WordWrap
-        WarpTextOnOffToolStripMenuItem.Checked = rtBox1.WordWrap
+        WrapTextOnOffToolStripMenuItem.Checked = rtBox1.WordWrap
     End Sub
 
     Private Sub WindowTopMostOnOffToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles WindowTopMostOnOffToolStripMenuItem.Click

@@ -33,7 +33,7 @@ Partial Class frmNewTamilNote
         Me.CmnuPasteToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem6 = New System.Windows.Forms.ToolStripSeparator()
         Me.FontFormatToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.WarpTextOnOffToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.WrapTextOnOffToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.WindowTopMostOnOffToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem7 = New System.Windows.Forms.ToolStripSeparator()
         Me.ExitApplicationToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -48,7 +48,7 @@ Partial Class frmNewTamilNote
         Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
         Me.addRunner1 = New System.Windows.Forms.Timer(Me.components)
         Me.ServerCheck = New System.Windows.Forms.Timer(Me.components)
-        Me.NetConnet = New System.Windows.Forms.Timer(Me.components)
+        Me.NetConnect = New System.Windows.Forms.Timer(Me.components)
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog()
         Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog()
         Me.ColorDialog1 = New System.Windows.Forms.ColorDialog()
@@ -244,7 +244,7 @@ Partial Class frmNewTamilNote
         '
         'ContextMenuStrip1
         '
-        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.UndoToolStripMenuItem, Me.ToolStripMenuItem5, Me.CmnuCutToolStripMenuItem, Me.CmnuCopyToolStripMenuItem, Me.CmnuPasteToolStripMenuItem, Me.ToolStripMenuItem6, Me.FontFormatToolStripMenuItem, Me.WarpTextOnOffToolStripMenuItem, Me.WindowTopMostOnOffToolStripMenuItem, Me.ToolStripMenuItem7, Me.ExitApplicationToolStripMenuItem})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.UndoToolStripMenuItem, Me.ToolStripMenuItem5, Me.CmnuCutToolStripMenuItem, Me.CmnuCopyToolStripMenuItem, Me.CmnuPasteToolStripMenuItem, Me.ToolStripMenuItem6, Me.FontFormatToolStripMenuItem, Me.WrapTextOnOffToolStripMenuItem, Me.WindowTopMostOnOffToolStripMenuItem, Me.ToolStripMenuItem7, Me.ExitApplicationToolStripMenuItem})
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         '
         'UndoToolStripMenuItem
@@ -280,12 +280,12 @@ Partial Class frmNewTamilNote
         Me.FontFormatToolStripMenuItem.Name = "FontFormatToolStripMenuItem"
         Me.FontFormatToolStripMenuItem.Text = "Font format"
         '
-        'WarpTextOnOffToolStripMenuItem
+        'WrapTextOnOffToolStripMenuItem
         '
-        Me.WarpTextOnOffToolStripMenuItem.Name = "WarpTextOnOffToolStripMenuItem"
-        Me.WarpTextOnOffToolStripMenuItem.Text = "Word wrap on/off"
-        Me.WarpTextOnOffToolStripMenuItem.Checked = True
-        Me.WarpTextOnOffToolStripMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.WrapTextOnOffToolStripMenuItem.Name = "WrapTextOnOffToolStripMenuItem"
+        Me.WrapTextOnOffToolStripMenuItem.Text = "Word wrap on/off"
+        Me.WrapTextOnOffToolStripMenuItem.Checked = True
+        Me.WrapTextOnOffToolStripMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
         '
         'WindowTopMostOnOffToolStripMenuItem
         '
@@ -353,7 +353,7 @@ Partial Class frmNewTamilNote
         'ServerCheck
         '
         '
-        'NetConnet
+        'NetConnect
         '
         '
         'OpenFileDialog1
@@ -1062,5 +1062,5 @@ Partial Class frmNewTamilNote
     Friend WithEvents addRunner1 As System.Windows.Forms.Timer
     Friend WithEvents Button12 As System.Windows.Forms.Button
     Friend WithEvents ServerCheck As System.Windows.Forms.Timer
-    Friend WithEvents NetConnet As System.Windows.Forms.Timer
+    Friend WithEvents NetConnect As System.Windows.Forms.Timer
 End Class

@@ -26,9 +26,9 @@ Public Class EditTests
     <Fact>
     Public Sub WordWrapAndTopMostToggleAndTickTheirItems()
         Using f As frmNewTamilNote = Note.Open()
-            f.WarpTextOnOffToolStripMenuItem.PerformClick()
+            f.WrapTextOnOffToolStripMenuItem.PerformClick()
             Assert.False(f.rtBox1.WordWrap)
-            Assert.False(f.WarpTextOnOffToolStripMenuItem.Checked)
+            Assert.False(f.WrapTextOnOffToolStripMenuItem.Checked)
             f.WindowTopMostOnOffToolStripMenuItem.PerformClick()
             Assert.True(f.TopMost)
             Assert.True(f.WindowTopMostOnOffToolStripMenuItem.Checked)
